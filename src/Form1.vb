@@ -142,8 +142,8 @@ Public Class Form1
         End Try
         Try
             If Not (Application.StartupPath.Contains("FarmingPlay22") Or Application.StartupPath.Contains("FarmingStudio22")) Then
-                If QVersion <> SendLink("https://updates.example/QuickPlay22/version.vsr") Then
-                    Dim Result As DialogResult = MessageBox.Show("Es ist ein Update für QuickPlay22 Verfügbar." & vbNewLine & "Möchtest du die Downloadseite Öffnen?" & vbNewLine & "Deine Version: " & QVersion & vbNewLine & "Neue Version: " & SendLink("https://updates.example/QuickPlay22/version.vsr"), "Update Verfügbar", MessageBoxButtons.YesNo)
+                If QVersion <> SendLink(My.Settings.UpdateServer & "QuickPlay22/version.vsr") Then
+                    Dim Result As DialogResult = MessageBox.Show("Es ist ein Update für QuickPlay22 Verfügbar." & vbNewLine & "Möchtest du die Downloadseite Öffnen?" & vbNewLine & "Deine Version: " & QVersion & vbNewLine & "Neue Version: " & SendLink(My.Settings.UpdateServer & "QuickPlay22/version.vsr"), "Update Verfügbar", MessageBoxButtons.YesNo)
                     Select Case Result
                         Case DialogResult.Yes
                             Diagnostics.Process.Start("https://downloads.example/filebase/index.php?entry/69-farmingplay22/")
@@ -530,7 +530,7 @@ Public Class Form1
                                     "&mods[" & ixx & "][version]=" & ListView3.Items.Item(ixx).SubItems.Item(1).Text & ""
             Next
             TX3 = TX
-            Dim ms1 As String = SendLinkPost("https://updates.example/modupdater/check.php", TX)
+            Dim ms1 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/check.php", TX)
             Dim jo As JObject = JObject.Parse(ms1)
             Dim itemCount As Integer
             itemCount = jo.SelectToken("content.count")
@@ -553,7 +553,7 @@ Public Class Form1
                                     "&mods[" & ixx & "][author]=" & ListView3.Items.Item(ixx).SubItems.Item(2).Text &
                                     "&mods[" & ixx & "][version]=" & ListView3.Items.Item(ixx).SubItems.Item(1).Text & ""
             Next
-            Dim Ms12 As String = SendLinkPost("https://updates.example/modupdater/update.php", TX2)
+            Dim Ms12 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", TX2)
             ToolStripStatusLabel2.Text = ""
             If MUIsCheck = True Then
                 Call AutoServ(ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString)
@@ -615,6 +615,7 @@ Public Class Form1
 
         Dim responseData As Stream = DirectCast(request.GetResponse, HttpWebResponse).GetResponseStream
         Dim DataFull As String = New StreamReader(responseData).ReadToEnd()
+        responseData.Close()
         Return DataFull
     End Function
 
