@@ -38,7 +38,7 @@ Public Class i18n
         language = lang
         ' The file for the chosen language must exist; this call is outside any Try here.
         Dim contents As String = My.Computer.FileSystem.ReadAllText(languagePath + lang + ".lng")
-        For Each line As String In contents.Split(vbNewLine)
+        For Each line As String In contents.Split({vbNewLine}, StringSplitOptions.None)
             If Not line = "" Then
                 ' Only the text up to the next "=" is kept as the value.
                 Dim key = line.Split("=")
