@@ -7,6 +7,8 @@ Partial Class Form1
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             If disposing AndAlso components IsNot Nothing Then
+                'Mono entfernt ein noch sichtbares Tray-Symbol sonst erst im Finalizer, wenn X schon geschlossen ist.
+                NotifyIcon1.Visible = False
                 components.Dispose()
             End If
         Finally
