@@ -32,7 +32,10 @@ Public Class JobTests
     <Fact>
     Public Sub Settings_OpensWithTheSavedValues_AndSavesWhatIsChanged()
         Job(Sub()
-                Settings.Reset()
+                ' No saved settings yet: each one holds its default.
+                Dim saved As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".local", "share")
+                If Directory.Exists(saved) Then Array.ForEach(Directory.GetFiles(saved, "user.config", SearchOption.AllDirectories), AddressOf File.Delete)
+                Settings.Reload()
                 Settings.exe = "/games/game.sh"
                 Settings.AutoServer = True
                 Dim window As Global.QuickPlay22.Settings = Forms.Settings
