@@ -5,7 +5,7 @@ set -uo pipefail
 cd "$(dirname "$0")/.."
 missing=""
 command -v mono >/dev/null || missing="mono-complete"
-command -v xvfb-run >/dev/null || missing="$missing xvfb"
+command -v xvfb-run >/dev/null || missing="$missing xvfb xauth"
 if [ -n "$missing" ]; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null || exit 1
 fi
