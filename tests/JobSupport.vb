@@ -82,7 +82,7 @@ Friend Module JobSupport
         Return condition()
     End Function
 
-    ' Shows the main form as the program does at a start, and waits out its start-up message.
+    ' Shows the main form as the program does at a start.
     Friend Function StartForm1() As Global.QuickPlay22.Form1
         Dim form1 As Global.QuickPlay22.Form1 = Forms.Form1
         form1.Show()
