@@ -223,6 +223,7 @@ Public Class Form1
 
     Public Sub AutoServ(FolderID As Integer)
         Try
+            AktvFileName = ""
             Dim i As Integer = 1
             Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & FolderID & ".mfp")
             ToolStripStatusLabel1.Text = "AutoServer: " & lines(0)
@@ -289,6 +290,7 @@ Public Class Form1
                         End If
                         Directory.CreateDirectory(ModCheckFolder)
                         Sleep(100)
+                        AktvFileName = foundFile
                         Using packs As ZipFile = ZipFile.Read(foundFile)
                             For Each file2 As String In packs.EntryFileNames
                                 If file2.EndsWith("modDesc.xml") Then
@@ -322,6 +324,7 @@ Public Class Form1
                             End If
                             Directory.CreateDirectory(ModCheckFolder)
                             Call Sleep(150)
+                            AktvFileName = f1
                             Using packs As ZipFile = ZipFile.Read(f1)
                                 For Each file2 As String In packs.EntryFileNames
                                     If file2.EndsWith("modDesc.xml") Then
@@ -349,14 +352,16 @@ Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            Select Case MessageBox.Show("Die Datei ist Beschädigt. Möchtest du sie Löschen?" & vbNewLine & AktvFileName, "Datei Beschädigt", MessageBoxButtons.YesNo)
-                Case DialogResult.Yes
-                    File.Delete(AktvFileName)
-                    Call AutoServ(FolderID)
-                    Exit Sub
-                Case DialogResult.No
+            If AktvFileName <> "" Then
+                Select Case MessageBox.Show("Die Datei ist Beschädigt. Möchtest du sie Löschen?" & vbNewLine & AktvFileName, "Datei Beschädigt", MessageBoxButtons.YesNo)
+                    Case DialogResult.Yes
+                        File.Delete(AktvFileName)
+                        Call AutoServ(FolderID)
+                        Exit Sub
+                    Case DialogResult.No
 
-            End Select
+                End Select
+            End If
         End Try
         LoadSyncCount = ListBox2.Items.Count
         Try
@@ -491,6 +496,7 @@ Public Class Form1
                     If foundFile.Extension = ".zip" Then
                         ExtractFileToDirectoryMD(foundFile.FullName, HotPilesx & "\ModUpdater")
                         Call Sleep(100)
+                        If File.Exists(HotPilesx & "\ModUpdater\modDesc.xml") = False Then Continue For
                         Dim N As Integer
                         Do
                             N = 1
@@ -525,9 +531,9 @@ Public Class Form1
             UPDCount = 0
             Dim TX As String = "HwID=" & Get_HWID & ""
             For ixx As Integer = 0 To ListView3.Items.Count - 1
-                TX = TX & "&mods[" & ixx & "][name]=" & ListView3.Items.Item(ixx).SubItems.Item(0).Text &
-                                    "&mods[" & ixx & "][author]=" & ListView3.Items.Item(ixx).SubItems.Item(2).Text &
-                                    "&mods[" & ixx & "][version]=" & ListView3.Items.Item(ixx).SubItems.Item(1).Text & ""
+                TX = TX & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
+                                    "&mods[" & ixx & "][author]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(2).Text) &
+                                    "&mods[" & ixx & "][version]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(1).Text) & ""
             Next
             TX3 = TX
             Dim ms1 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/check.php", TX)
@@ -549,19 +555,19 @@ Public Class Form1
 
             Dim TX2 As String = "HwID=" & Get_HWID & ""
             For ixx As Integer = 0 To ListView3.Items.Count - 1
-                TX2 = TX2 & "&mods[" & ixx & "][name]=" & ListView3.Items.Item(ixx).SubItems.Item(0).Text &
-                                    "&mods[" & ixx & "][author]=" & ListView3.Items.Item(ixx).SubItems.Item(2).Text &
-                                    "&mods[" & ixx & "][version]=" & ListView3.Items.Item(ixx).SubItems.Item(1).Text & ""
+                TX2 = TX2 & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
+                                    "&mods[" & ixx & "][author]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(2).Text) &
+                                    "&mods[" & ixx & "][version]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(1).Text) & ""
             Next
             Dim Ms12 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", TX2)
             ToolStripStatusLabel2.Text = ""
-            If MUIsCheck = True Then
-                Call AutoServ(ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString)
-                MUIsCheck = False
-            End If
         Catch ex As Exception
-
+            MsgBox("ModUpdater: " & ex.Message)
         End Try
+        If MUIsCheck = True Then
+            Call AutoServ(ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString)
+            MUIsCheck = False
+        End If
     End Sub
 
     Public Sub ExtractFileToDirectoryMD(zipFileNameMD As String, outputDirectoryMD As String)
@@ -698,6 +704,10 @@ Public Class Form1
     End Sub
 
     Private Sub client_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles client.DownloadFileCompleted
+        If e.Error IsNot Nothing Then
+            File.Delete(e.UserState)
+            MsgBox(e.Error.Message & vbNewLine & e.UserState)
+        End If
         ListBox2.Items.RemoveAt(ListBox2.Items.Count - 1)
         If ListBox2.Items.Count = 0 Then
             MetroProgressbar1.Visible = False
@@ -751,6 +761,7 @@ Public Class Form1
     Public Sub btnNSetSync()
         Dim i As Integer = 1
         Try
+            AktvFileName = ""
             Dim d As String() = Directory.GetFiles(ModFolderPath)
             For Each f1 As String In d
                 Dim fileParts As String() = Path.GetFileName(f1).Split(".")
@@ -817,6 +828,7 @@ Public Class Form1
                                 End If
                                 Directory.CreateDirectory(ModCheckFolder)
                                 Sleep(100)
+                                AktvFileName = foundFile
                                 Using packs As ZipFile = ZipFile.Read(foundFile)
                                     For Each file2 As String In packs.EntryFileNames
                                         If file2.EndsWith("modDesc.xml") Then
@@ -850,6 +862,7 @@ Public Class Form1
                                     End If
                                     Directory.CreateDirectory(ModCheckFolder)
                                     Call Sleep(150)
+                                    AktvFileName = f2
                                     Using packs As ZipFile = ZipFile.Read(f2)
                                         For Each file2 As String In packs.EntryFileNames
                                             If file2.EndsWith("modDesc.xml") Then
@@ -880,14 +893,16 @@ Public Class Form1
                 End If
             Next
         Catch ex As Exception
-            Select Case MessageBox.Show("Die Datei ist Beschädigt. Möchtest du sie Löschen?" & vbNewLine & AktvFileName, "Datei Beschädigt", MessageBoxButtons.YesNo)
-                Case DialogResult.Yes
-                    File.Delete(AktvFileName)
-                    Call btnNSetSync()
-                    Exit Sub
-                Case DialogResult.No
+            If AktvFileName <> "" Then
+                Select Case MessageBox.Show("Die Datei ist Beschädigt. Möchtest du sie Löschen?" & vbNewLine & AktvFileName, "Datei Beschädigt", MessageBoxButtons.YesNo)
+                    Case DialogResult.Yes
+                        File.Delete(AktvFileName)
+                        Call btnNSetSync()
+                        Exit Sub
+                    Case DialogResult.No
 
-            End Select
+                End Select
+            End If
         End Try
         LoadSyncCount = ListBox2.Items.Count
         Try
@@ -1135,10 +1150,10 @@ Public Class Form1
             NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
 
             If NumberOfLines = 6 Then
-                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(1) & "\" & modFile)
+                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(1) & "\" & modFile, lines(1) & "\" & modFile)
                 Exit Sub
             ElseIf NumberOfLines = 7 Then
-                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(6) & "\" & modFile)
+                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(6) & "\" & modFile, lines(6) & "\" & modFile)
                 ListBox3.Items.Add(modFile)
                 Exit Sub
             End If
@@ -1186,10 +1201,10 @@ Public Class Form1
         For pf As Integer = 0 To 100
             Label1.Text = pf & "%"
             If Not pf = 100 Then
-                If pf > 30 Then
+                If pf > 30 And pf <= 50 Then
                     MetroProgressbar1.Value = pf
                     Call Sleep(5)
-                ElseIf pf > 50 Then
+                ElseIf pf > 50 And pf <= 70 Then
                     MetroProgressbar1.Value = pf
                     Call Sleep(50)
                 ElseIf pf > 70 Then

@@ -39,7 +39,7 @@ Public Class i18n
         ' The file for the chosen language must exist; this call is outside any Try here.
         Dim contents As String = My.Computer.FileSystem.ReadAllText(languagePath + lang + ".lng")
         For Each line As String In contents.Split({vbNewLine}, StringSplitOptions.None)
-            If Not line = "" Then
+            If line.Contains("=") Then
                 ' Only the text up to the next "=" is kept as the value.
                 Dim key = line.Split("=")
                 ' Remove before Add so a key listed twice keeps its last value instead of throwing
@@ -51,8 +51,8 @@ Public Class i18n
         Changed(variables)
     End Sub
     Public Sub Changed(variables As Dictionary(Of String, String))
-        ' The first exception stops all remaining assignments without any report, so later windows
-        ' keep their old text.
+        ' The first exception stops all remaining assignments and is shown; later windows keep their
+        ' old text.
         Try
             Form1.QPStarted = Lang(variables, "QPStart_st")
             Form1.CheckFinish = Lang(variables, "DLFinish_st")
@@ -105,6 +105,7 @@ Public Class i18n
             Settings.Button4.Text = Lang(variables, "S_SetPath_btn")
             Settings.Button128.Text = Lang(variables, "S_SaveSettings_btn")
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Public Function Lang(variables As Dictionary(Of String, String), key As String) As String

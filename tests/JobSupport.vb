@@ -4,12 +4,14 @@ Imports Ionic.Zip
 
 ' What the job tests share: a clean DrariLix folder and settings, the program's own default form
 ' instances, the stand-ins from stubs/, a pump for the forms' timers and downloads, and a timer
-' that closes each message box the program shows and keeps its caption.
+' that closes each message box the program shows and keeps its caption (answering Yes where the
+' caption is YesTo).
 Friend Module JobSupport
     Friend ReadOnly DrariLix As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix"
     Friend ReadOnly RepoRoot As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
     Friend ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "QuickPlay22.Tests")
     Friend ReadOnly Dialogs As New List(Of String)
+    Friend YesTo As String
     Private ReadOnly servers As New List(Of Process)
 
     Friend ReadOnly Property Settings As Global.QuickPlay22.My.MySettings
@@ -48,11 +50,13 @@ Friend Module JobSupport
         Settings.exe = Path.Combine(game, "game.sh")
         Settings("UpdateServer") = "http://127.0.0.1:1/"
         Dialogs.Clear()
+        YesTo = Nothing
         Dim dialogCloser As New Timer With {.Interval = 200}
         AddHandler dialogCloser.Tick, Sub()
                                           For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
                                               Dialogs.Add(box.Text)
-                                              box.Close()
+                                              Dim yes As Button = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                              If box.Text = YesTo AndAlso yes IsNot Nothing Then yes.PerformClick() Else box.Close()
                                           Next
                                       End Sub
         dialogCloser.Start()

@@ -195,6 +195,7 @@ Public Class JobTests
                 Dim server As String = NewFolder("server")
                 Dim mods As String = NewFolder("mods")
                 Dim other As String = NewFolder("other")
+                Dim gone As String = NewFolder("gone")
                 MakeMod(server, "ModA", "2.0")
                 MakeMod(server, "ModB", "1.0")
                 MakeMod(mods, "ModA", "1.0")
@@ -203,6 +204,7 @@ Public Class JobTests
                 Dim address As String = StartServer(server, "stats")
                 WriteProfile(1, "Synced", mods, "farmer", address, "secret", "stats")
                 WriteProfile(2, "WrongCode", other, "farmer", address, "secret", "wrong")
+                WriteProfile(3, "Gone", gone, "farmer", address, "secret", "stats")
                 Dim form1 As Global.QuickPlay22.Form1 = StartForm1()
                 form1.SPIELENToolStripMenuItem.PerformClick()
                 Assert.True(WaitFor(Function() GameLog().Contains(mods)))
@@ -212,6 +214,16 @@ Public Class JobTests
                 form1.SPIELENToolStripMenuItem.PerformClick()
                 Assert.True(WaitFor(Function() GameLog().Contains(other)))
                 Assert.Equal({"ModC.zip"}, FileNames(other))
+                ' The server loses ModB after listing it: its download fails, is reported and leaves no file.
+                Dim loses As New Timer With {.Interval = 100}
+                AddHandler loses.Tick, Sub() If form1.Label1.Text = "Mods werden Aktualisiert..." Then File.Delete(Path.Combine(server, "ModB.zip"))
+                loses.Start()
+                form1.ToolStripComboBox1.SelectedItem = "Gone"
+                form1.SPIELENToolStripMenuItem.PerformClick()
+                Assert.True(WaitFor(Function() GameLog().Contains(gone)))
+                loses.Dispose()
+                Assert.Single(Dialogs)
+                Assert.Equal({"ModA.zip"}, FileNames(gone))
             End Sub)
     End Sub
 
@@ -225,9 +237,12 @@ Public Class JobTests
                 Dim address As String = StartServer(server, "stats")
                 WriteProfile(1, "Synced", mods, "farmer", address, "secret", "stats")
                 WriteProfile(2, "NoUser", noUser, "", address, "secret", "stats")
+                File.WriteAllText(Path.Combine(mods, "Broken.zip"), "no zip")
+                YesTo = "Datei Beschädigt"
                 Settings.AutoServer = True
                 Dim form1 As Global.QuickPlay22.Form1 = StartForm1()
                 Assert.True(WaitFor(Function() form1.Label1.Text = "AutoServ Beendet..."))
+                Assert.Equal({"Datei Beschädigt"}, Dialogs)
                 Assert.Equal({"ModA.zip"}, FileNames(mods))
                 Assert.Empty(FileNames(noUser))
                 Assert.Equal("", GameLog())
@@ -243,6 +258,10 @@ Public Class JobTests
                 MakeMod(server, "ModB", "1.0")
                 MakeMod(mods, "ModA", "1.0")
                 MakeMod(mods, "ModB", "1.0")
+                Using notAMod As New Ionic.Zip.ZipFile()
+                    notAMod.AddEntry("readme.txt", "no modDesc.xml")
+                    notAMod.Save(Path.Combine(mods, "Readme.zip"))
+                End Using
                 File.WriteAllText(Path.Combine(server, "version.vsr"), "QP_1.2.5")
                 Dim address As String = StartServer(server, "stats")
                 Settings("UpdateServer") = address
@@ -260,6 +279,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub ModUpdater_ReportsAnUpdateServerOutOfReach_AndAutoServerGoesOn()
+        Job(Sub()
+                Dim server As String = NewFolder("server")
+                Dim mods As String = NewFolder("mods")
+                MakeMod(server, "ModA", "1.0")
+                WriteProfile(1, "Synced", mods, "farmer", StartServer(server, "stats"), "secret", "stats")
+                Settings.AutoServer = True
+                Settings.ModUpdater = True
+                Dim form1 As Global.QuickPlay22.Form1 = StartForm1()
+                Assert.True(WaitFor(Function() form1.Label1.Text = "AutoServ Beendet..."))
+                Assert.Single(Dialogs)
+                Assert.Equal({"ModA.zip"}, FileNames(mods))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Language_ShowsTheFileTexts_AndAppendsAMissingKeyOnce()
         Job(Sub()
                 WriteProfile(1, "Alpha", NewFolder("alpha"), "", "", "", "")
@@ -270,7 +305,8 @@ Public Class JobTests
                 Dim locale As String = Path.Combine(Application.StartupPath, "Locale")
                 Dim test As String = Path.Combine(locale, "Test.lng")
                 Try
-                    File.WriteAllText(test, String.Join(vbCrLf, File.ReadAllLines(Path.Combine(locale, "German.lng")).Where(Function(l) Not l.StartsWith("S_FS22App_lbl="))))
+                    ' It ends in a line without "=": a line feed left after the last line end.
+                    File.WriteAllText(test, String.Join(vbCrLf, File.ReadAllLines(Path.Combine(locale, "German.lng")).Where(Function(l) Not l.StartsWith("S_FS22App_lbl="))) & vbCrLf & vbLf)
                     Dim language As New Global.QuickPlay22.i18n()
                     language.SetLanguage("Test")
                     language.SetLanguage("Test")
