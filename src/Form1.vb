@@ -637,6 +637,7 @@ Public Class Form1
 
     Private Sub SPIELENToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SPIELENToolStripMenuItem.Click
         Try
+            FCheck = False
 
             Dim PPath As String = System.IO.Path.GetFileName(Application.ExecutablePath)
             Dim CoF As String = (Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\")
@@ -748,7 +749,11 @@ Public Class Form1
                     Exit Sub
                 End If
             Else
-                Call StartGame()
+                If NumberOfLines = 7 Then
+                    Call LoadGame()
+                Else
+                    Call StartGame()
+                End If
                 Exit Sub
             End If
 

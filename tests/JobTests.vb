@@ -224,6 +224,30 @@ Public Class JobTests
                 loses.Dispose()
                 Assert.Single(Dialogs)
                 Assert.Equal({"ModA.zip"}, FileNames(gone))
+                ' Played again in the same run with nothing to download: the game starts again.
+                form1.ToolStripComboBox1.SelectedItem = "Synced"
+                form1.SPIELENToolStripMenuItem.PerformClick()
+                Assert.True(WaitFor(Function() GameLog().Split(ChrW(10)).Count(Function(l) l = "started mods=" & mods) = 2))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Spielen_EcoProfileWithServer_DownloadsIntoTheEcoFolder_ThenLoadsTheListedMods()
+        Job(Sub()
+                Dim server As String = NewFolder("server")
+                Dim mods As String = NewFolder("mods")
+                Dim store As String = NewFolder("store")
+                MakeMod(server, "ModA", "2.0")
+                MakeMod(mods, "ModA", "1.0")
+                MakeMod(store, "ModB", "1.0")
+                WriteProfile(1, "Eco", mods, "farmer", StartServer(server, "stats"), "secret", "stats", store)
+                File.WriteAllLines(DrariLix & "\SaveFolders\1.smfp", {"ModA.zip"})
+                Dim form1 As Global.QuickPlay22.Form1 = StartForm1()
+                form1.SPIELENToolStripMenuItem.PerformClick()
+                Assert.True(WaitFor(Function() GameLog().Contains(mods)))
+                Assert.Equal({"ModA.zip"}, FileNames(mods))
+                Assert.Equal("2.0", ModVersion(Path.Combine(mods, "ModA.zip")))
+                Assert.Equal({"ModB.zip"}, FileNames(store))
             End Sub)
     End Sub
 
