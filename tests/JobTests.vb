@@ -261,6 +261,7 @@ Public Class JobTests
                 Dim address As String = StartServer(server, "stats")
                 WriteProfile(1, "Synced", mods, "farmer", address, "secret", "stats")
                 WriteProfile(2, "NoUser", noUser, "", address, "secret", "stats")
+                ' A damaged zip: the scan names it, deletes it on Yes and goes on.
                 File.WriteAllText(Path.Combine(mods, "Broken.zip"), "no zip")
                 YesTo = "Datei Beschädigt"
                 Settings.AutoServer = True
@@ -282,6 +283,7 @@ Public Class JobTests
                 MakeMod(server, "ModB", "1.0")
                 MakeMod(mods, "ModA", "1.0")
                 MakeMod(mods, "ModB", "1.0")
+                ' A zip without modDesc.xml is no mod: the check passes it over.
                 Using notAMod As New Ionic.Zip.ZipFile()
                     notAMod.AddEntry("readme.txt", "no modDesc.xml")
                     notAMod.Save(Path.Combine(mods, "Readme.zip"))
