@@ -11,8 +11,8 @@ Imports System.Text
 Imports Newtonsoft.Json.Linq
 
 Public Class Form1
-    Public HotPilesz As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\GlobalSettings\"
-    Public HotPiles As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\"
+    Public GlobalSettingsPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\GlobalSettings\"
+    Public DrariLixPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\"
     Public ModFolderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\ModFolder"
     Public SaveFolderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\SaveFolders"
     Public ModCheckFolder As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\QuickPlay22\ModCheck"
@@ -53,7 +53,6 @@ Public Class Form1
     Dim FCheck As Boolean = False
     Dim DLCount As Integer
     Dim AktuellPath As String
-    Public HotPilesx As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\"
     Public SelItem As String
     Public SGID As Integer
 
@@ -89,21 +88,21 @@ Public Class Form1
             MetroComboBox1.SelectedIndex = 0
         End If
         Try
-            If System.IO.File.Exists(HotPilesz & "\mygames2.txt") = True Then
+            If System.IO.File.Exists(GlobalSettingsPath & "\mygames2.txt") = True Then
                 Try
-                    Dim lines As String() = System.IO.File.ReadAllLines(HotPilesz & "\mygames.txt")
+                    Dim lines As String() = System.IO.File.ReadAllLines(GlobalSettingsPath & "\mygames.txt")
                     My.Settings.mygames = lines(0)
                 Catch ex As Exception
 
                 End Try
                 Try
-                    Dim lines1 As String() = System.IO.File.ReadAllLines(HotPilesz & "\ls22exe.txt")
+                    Dim lines1 As String() = System.IO.File.ReadAllLines(GlobalSettingsPath & "\ls22exe.txt")
                     My.Settings.exe = lines1(0)
                 Catch ex As Exception
 
                 End Try
                 Try
-                    Dim lines2 As String() = System.IO.File.ReadAllLines(HotPilesz & "\lang.txt")
+                    Dim lines2 As String() = System.IO.File.ReadAllLines(GlobalSettingsPath & "\lang.txt")
                     My.Settings.Lang = lines2(0)
                     MetroComboBox1.SelectedItem = lines2(0)
                 Catch ex As Exception
@@ -481,11 +480,11 @@ Public Class Form1
                 MUCCount = 0
                 ListView4.Items.Clear()
                 ListView3.Items.Clear()
-                If File.Exists(HotPilesx & "\ModUpdater\modDesc.xml") Then
-                    File.Delete(HotPilesx & "\ModUpdater\modDesc.xml")
+                If File.Exists(DrariLixPath & "\ModUpdater\modDesc.xml") Then
+                    File.Delete(DrariLixPath & "\ModUpdater\modDesc.xml")
                 End If
-                If Not Directory.Exists(HotPilesx & "\ModUpdater") Then
-                    Directory.CreateDirectory(HotPilesx & "\ModUpdater")
+                If Not Directory.Exists(DrariLixPath & "\ModUpdater") Then
+                    Directory.CreateDirectory(DrariLixPath & "\ModUpdater")
                 End If
                 Dim itemCount As Integer = My.Computer.FileSystem.GetFiles(ModPath, FileIO.SearchOption.SearchTopLevelOnly, "*.zip").Count
                 Dim dir As New DirectoryInfo(ModPath)
@@ -494,14 +493,14 @@ Public Class Form1
                     MUCCount = MUCCount + 1
                     ToolStripStatusLabel2.Text = "(" & MUCCount & "/" & itemCount & ")"
                     If foundFile.Extension = ".zip" Then
-                        ExtractFileToDirectoryMD(foundFile.FullName, HotPilesx & "\ModUpdater")
+                        ExtractFileToDirectoryMD(foundFile.FullName, DrariLixPath & "\ModUpdater")
                         Call Sleep(100)
-                        If File.Exists(HotPilesx & "\ModUpdater\modDesc.xml") = False Then Continue For
+                        If File.Exists(DrariLixPath & "\ModUpdater\modDesc.xml") = False Then Continue For
                         Dim N As Integer
                         Do
                             N = 1
-                        Loop While File.Exists(HotPilesx & "\ModUpdater\modDesc.xml") = False
-                        Dim document As XDocument = XDocument.Load(HotPilesx & "\ModUpdater\modDesc.xml")
+                        Loop While File.Exists(DrariLixPath & "\ModUpdater\modDesc.xml") = False
+                        Dim document As XDocument = XDocument.Load(DrariLixPath & "\ModUpdater\modDesc.xml")
                         For Each Entry In document.Descendants("modDesc")
                             Dim xTitle As XElement = Entry.Element("title")
                             Dim xTitleDE As XElement = xTitle.Element("en")
@@ -512,7 +511,7 @@ Public Class Form1
                             item.SubItems.Add(xVersion.Value)
                             item.SubItems.Add(xAuthor.Value)
                             Call Sleep(100)
-                            File.Delete(HotPilesx & "\ModUpdater\modDesc.xml")
+                            File.Delete(DrariLixPath & "\ModUpdater\modDesc.xml")
                             If MUCCount = itemCount Then
                                 Exit For
                             End If
@@ -713,7 +712,7 @@ Public Class Form1
         If ListBox2.Items.Count = 0 Then
             MetroProgressbar1.Visible = False
             Label1.Text = CheckFinish
-            If File.Exists(HotPiles & "\SaveFolders\" & ixu & ".smfp") Then
+            If File.Exists(DrariLixPath & "\SaveFolders\" & ixu & ".smfp") Then
                 Dim result As DialogResult = MessageBox.Show(SaveEcoDesc, SaveEcoTitle, MessageBoxButtons.YesNo)
                 Select Case result
 
@@ -728,7 +727,7 @@ Public Class Form1
 
                             End If
                         Next
-                        Call ListBox_Save(ListBox1, HotPiles & "\SaveFolders\" & ixu & ".smfp")
+                        Call ListBox_Save(ListBox1, DrariLixPath & "\SaveFolders\" & ixu & ".smfp")
 
                     Case DialogResult.No
 
@@ -1037,7 +1036,7 @@ Public Class Form1
                                 If lines1(1).Count <> 0 AndAlso lines1(1).Count > 0 Then
                                     If File.Exists(foundFile) Then
                                         Dim fileName = My.Computer.FileSystem.GetName(foundFile)
-                                        File.Move(foundFile, HotPilesx & "\TempSaveFolders\" & fileName)
+                                        File.Move(foundFile, DrariLixPath & "\TempSaveFolders\" & fileName)
                                     End If
                                 End If
 
@@ -1055,7 +1054,7 @@ Public Class Form1
                                 End If
                             Next
                             Call Sleep(1000)
-                            For Each foundFile As String In Directory.GetFiles(HotPilesx & "\TempSaveFolders\")
+                            For Each foundFile As String In Directory.GetFiles(DrariLixPath & "\TempSaveFolders\")
                                 If File.Exists(foundFile) Then
                                     Dim fileName = My.Computer.FileSystem.GetName(foundFile)
                                     If File.Exists(lines1(6) & "\" & fileName) Then
@@ -1226,7 +1225,7 @@ Public Class Form1
         If Label1.Text = "100%" Then
             Label1.Text = "..."
             If SID = True Then
-                Diagnostics.Process.Start(HotPiles & "\LS22.lnk")
+                Diagnostics.Process.Start(DrariLixPath & "\LS22.lnk")
             Else
 
                 Diagnostics.Process.Start(My.Settings.exe)

@@ -7,7 +7,7 @@ Public Class InstallCheck
         Timer1.Enabled = False
         IO.Directory.CreateDirectory(Form1.ModFolderPath)
         IO.Directory.CreateDirectory(Form1.SaveFolderPath)
-        IO.Directory.CreateDirectory(Form1.HotPilesx & "TempSaveFolders")
+        IO.Directory.CreateDirectory(Form1.DrariLixPath & "TempSaveFolders")
         My.Settings.FirstStart = False
         My.Settings.Save()
         Form1.Show()
