@@ -581,7 +581,7 @@ Public Class Form1
                     Next
                 End Using
             End If
-        Catch generatedExceptionName As Exception
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -1148,16 +1148,16 @@ Public Class Form1
             Call Sleep(200)
             WebBrowser1.Navigate(lines(3))
 
-            Dim ShutUpUnused As Integer = ListBox2.Items.Count - 1
-            Dim modFile As String = Path.GetFileName(ListBox2.Items.Item(ShutUpUnused).ToString & ".zip")
+            Dim lastIndex As Integer = ListBox2.Items.Count - 1
+            Dim modFile As String = Path.GetFileName(ListBox2.Items.Item(lastIndex).ToString & ".zip")
 
             NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
 
             If NumberOfLines = 6 Then
-                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(1) & "\" & modFile, lines(1) & "\" & modFile)
+                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(lastIndex).ToString & ".zip"), lines(1) & "\" & modFile, lines(1) & "\" & modFile)
                 Exit Sub
             ElseIf NumberOfLines = 7 Then
-                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(ShutUpUnused).ToString & ".zip"), lines(6) & "\" & modFile, lines(6) & "\" & modFile)
+                client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(lastIndex).ToString & ".zip"), lines(6) & "\" & modFile, lines(6) & "\" & modFile)
                 ListBox3.Items.Add(modFile)
                 Exit Sub
             End If
@@ -1178,7 +1178,7 @@ Public Class Form1
             Label1.Text = DLFile & ListBox2.Items.Item(ListBox2.Items.Count - 1).ToString & " (" & ListBox2.Items.Count & ")" & vbNewLine & "(" & e.ProgressPercentage & "%)"
             MetroProgressbar1.Maximum = e.TotalBytesToReceive
             MetroProgressbar1.Value = e.BytesReceived
-        Catch generatedExceptionName As Exception
+        Catch ex As Exception
 
         End Try
     End Sub
