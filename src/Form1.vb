@@ -223,7 +223,6 @@ Public Class Form1
     Public Sub AutoServ(FolderID As Integer)
         Try
             AktvFileName = ""
-            Dim i As Integer = 1
             Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & FolderID & ".mfp")
             ToolStripStatusLabel1.Text = "AutoServer: " & lines(0)
             If My.Settings.ModUpdater = True And LastCheck <> lines(1) Then
@@ -496,10 +495,6 @@ Public Class Form1
                         ExtractFileToDirectoryMD(foundFile.FullName, DrariLixPath & "\ModUpdater")
                         Call Sleep(100)
                         If File.Exists(DrariLixPath & "\ModUpdater\modDesc.xml") = False Then Continue For
-                        Dim N As Integer
-                        Do
-                            N = 1
-                        Loop While File.Exists(DrariLixPath & "\ModUpdater\modDesc.xml") = False
                         Dim document As XDocument = XDocument.Load(DrariLixPath & "\ModUpdater\modDesc.xml")
                         For Each Entry In document.Descendants("modDesc")
                             Dim xTitle As XElement = Entry.Element("title")
@@ -558,7 +553,7 @@ Public Class Form1
                                     "&mods[" & ixx & "][author]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(2).Text) &
                                     "&mods[" & ixx & "][version]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(1).Text) & ""
             Next
-            Dim Ms12 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", TX2)
+            SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", TX2)
             ToolStripStatusLabel2.Text = ""
         Catch ex As Exception
             MsgBox("ModUpdater: " & ex.Message)
@@ -607,8 +602,7 @@ Public Class Form1
     Public Function SendLinkPost(link As String, post As String) As String
         Dim request As HttpWebRequest = DirectCast(WebRequest.Create(link), HttpWebRequest)
         Dim encoding As New UTF8Encoding
-        Dim postData As String = post
-        Dim byteData As Byte() = encoding.GetBytes(postData)
+        Dim byteData As Byte() = encoding.GetBytes(post)
 
         request.Method = "POST"
         request.ContentType = "application/x-www-form-urlencoded"
@@ -618,7 +612,7 @@ Public Class Form1
             postStream.Write(byteData, 0, byteData.Length)
         End Using
 
-        Dim responseData As Stream = DirectCast(request.GetResponse, HttpWebResponse).GetResponseStream
+        Dim responseData As Stream = request.GetResponse.GetResponseStream
         Dim DataFull As String = New StreamReader(responseData).ReadToEnd()
         responseData.Close()
         Return DataFull
@@ -638,8 +632,6 @@ Public Class Form1
         Try
             FCheck = False
 
-            Dim PPath As String = System.IO.Path.GetFileName(Application.ExecutablePath)
-            Dim CoF As String = (Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\DrariLix\")
             LastStartName = CStr(ToolStripComboBox1.SelectedItem)
             SelItem = CStr(ToolStripComboBox1.SelectedItem)
             Dim d As String() = Directory.GetFiles(ModFolderPath)
