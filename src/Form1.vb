@@ -42,10 +42,10 @@ Public Class Form1
     Dim MUCCount As Integer = 0
     Dim LastCMUFile As String
     Dim UPDCount As Integer = 0
-    Dim TX3 As String
+    Dim LastCheckPost As String
     Dim SGName As String
     Public LastStartName As String
-    Dim ixu As Integer
+    Dim AktvFolderID As Integer
     Dim NumberOfLines As Integer
     Dim isMoved As Boolean = False
     Dim LoadSyncCount As Integer
@@ -462,7 +462,7 @@ Public Class Form1
                 MetroProgressbar1.Maximum = 100
                 MetroProgressbar1.Value = 0
                 Label1.Text = "Liste" & ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString & "wird Aktualisiert..."
-                ixu = ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString
+                AktvFolderID = ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString
                 SGID = ListBox4.Items.Item(ListBox4.Items.Count - 1).ToString
                 Call SyncMods()
                 DLCount = ListBox2.Items.Count
@@ -523,37 +523,37 @@ Public Class Form1
     Public Sub CheckModUpdates()
         Try
             UPDCount = 0
-            Dim TX As String = "HwID=" & Get_HWID & ""
+            Dim checkPost As String = "HwID=" & Get_HWID & ""
             For ixx As Integer = 0 To ListView3.Items.Count - 1
-                TX = TX & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
+                checkPost = checkPost & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
                                     "&mods[" & ixx & "][author]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(2).Text) &
                                     "&mods[" & ixx & "][version]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(1).Text) & ""
             Next
-            TX3 = TX
-            Dim ms1 As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/check.php", TX)
-            Dim jo As JObject = JObject.Parse(ms1)
+            LastCheckPost = checkPost
+            Dim checkAnswer As String = SendLinkPost(My.Settings.UpdateServer & "modupdater/check.php", checkPost)
+            Dim jo As JObject = JObject.Parse(checkAnswer)
             Dim itemCount As Integer
             itemCount = jo.SelectToken("content.count")
             For ix1 As Integer = 0 To itemCount - 1
-                Dim b As Integer = jo.SelectToken("content." & ix1 & ".updateable")
-                If b = 1 Then
+                Dim updateable As Integer = jo.SelectToken("content." & ix1 & ".updateable")
+                If updateable = 1 Then
                     UPDCount = UPDCount + 1
-                    Dim ms2 = jo.SelectToken("content." & ix1 & ".name").ToString
-                    Dim ms3 = jo.SelectToken("content." & ix1 & ".author").ToString
-                    Dim ms4 = jo.SelectToken("content." & ix1 & ".version").ToString
-                    Dim item As ListViewItem = ListView4.Items.Add(ms2)
-                    item.SubItems.Add(ms3)
-                    item.SubItems.Add(ms4)
+                    Dim modName = jo.SelectToken("content." & ix1 & ".name").ToString
+                    Dim modAuthor = jo.SelectToken("content." & ix1 & ".author").ToString
+                    Dim modVersion = jo.SelectToken("content." & ix1 & ".version").ToString
+                    Dim item As ListViewItem = ListView4.Items.Add(modName)
+                    item.SubItems.Add(modAuthor)
+                    item.SubItems.Add(modVersion)
                 End If
             Next
 
-            Dim TX2 As String = "HwID=" & Get_HWID & ""
+            Dim updatePost As String = "HwID=" & Get_HWID & ""
             For ixx As Integer = 0 To ListView3.Items.Count - 1
-                TX2 = TX2 & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
+                updatePost = updatePost & "&mods[" & ixx & "][name]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(0).Text) &
                                     "&mods[" & ixx & "][author]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(2).Text) &
                                     "&mods[" & ixx & "][version]=" & WebUtility.UrlEncode(ListView3.Items.Item(ixx).SubItems.Item(1).Text) & ""
             Next
-            SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", TX2)
+            SendLinkPost(My.Settings.UpdateServer & "modupdater/update.php", updatePost)
             ToolStripStatusLabel2.Text = ""
         Catch ex As Exception
             MsgBox("ModUpdater: " & ex.Message)
@@ -566,8 +566,8 @@ Public Class Form1
 
     Public Sub ExtractFileToDirectoryMD(zipFileNameMD As String, outputDirectoryMD As String)
         Try
-            Dim y As New FileInfo(zipFileNameMD)
-            If y.Extension = ".zip" Then
+            Dim zipInfo As New FileInfo(zipFileNameMD)
+            If zipInfo.Extension = ".zip" Then
                 Using zip As ZipFile = ZipFile.Read(zipFileNameMD)
                     For Each s As String In zip.EntryFileNames
                         If s.EndsWith("modDesc.xml") Then
@@ -704,13 +704,13 @@ Public Class Form1
         If ListBox2.Items.Count = 0 Then
             MetroProgressbar1.Visible = False
             Label1.Text = CheckFinish
-            If File.Exists(DrariLixPath & "\SaveFolders\" & ixu & ".smfp") Then
+            If File.Exists(DrariLixPath & "\SaveFolders\" & AktvFolderID & ".smfp") Then
                 Dim result As DialogResult = MessageBox.Show(SaveEcoDesc, SaveEcoTitle, MessageBoxButtons.YesNo)
                 Select Case result
 
                     Case DialogResult.Yes
                         ListBox1.Items.Clear()
-                        Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp")
+                        Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp")
 
                         For Each foundFile As String In Directory.GetFiles(lines(1))
                             If LastStartName = lines(0) Then
@@ -719,7 +719,7 @@ Public Class Form1
 
                             End If
                         Next
-                        Call ListBox_Save(ListBox1, DrariLixPath & "\SaveFolders\" & ixu & ".smfp")
+                        Call ListBox_Save(ListBox1, DrariLixPath & "\SaveFolders\" & AktvFolderID & ".smfp")
 
                     Case DialogResult.No
 
@@ -776,7 +776,7 @@ Public Class Form1
                 If File.Exists(ModFolderPath & "\" & i & ".mfp") Then
                     Dim lines1 As String() = File.ReadAllLines(ModFolderPath & "\" & i & ".mfp")
                     If SelItem = lines1(0) Then
-                        ixu = i
+                        AktvFolderID = i
                         NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & i & ".mfp").Length
                         If NumberOfLines = 7 Then
                             For Each foundFile As String In Directory.GetFiles(lines1(1))
@@ -786,7 +786,7 @@ Public Class Form1
                                 End If
                             Next
                         End If
-                        Call ListBox_Read(ListBox3, SaveModFolderPath & ixu & ".smfp")
+                        Call ListBox_Read(ListBox3, SaveModFolderPath & AktvFolderID & ".smfp")
                         If lines1(3) = "" Then
                             MetroProgressbar1.Maximum = 100
                             MetroProgressbar1.Value = 0
@@ -814,8 +814,8 @@ Public Class Form1
                         If File.Exists(ModCheckFolder & "\modDesc.xml") Then
                             File.Delete(ModCheckFolder & "\modDesc.xml")
                         End If
-                        AktuellPath = ModFolderPath & "\" & ixu & ".mfp"
-                        NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
+                        AktuellPath = ModFolderPath & "\" & AktvFolderID & ".mfp"
+                        NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp").Length
                         If NumberOfLines = 6 Then
                             For Each foundFile As String In My.Computer.FileSystem.GetFiles(lines1(1), FileIO.SearchOption.SearchAllSubDirectories, "*.zip")
                                 Dim fileParts As String() = Path.GetFileName(foundFile).Split(".")
@@ -983,7 +983,7 @@ Public Class Form1
                 MetroProgressbar1.Maximum = 100
                 MetroProgressbar1.Value = 0
                 If FCheck = False Then
-                    NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
+                    NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp").Length
                     If NumberOfLines = 7 Then
                         Call LoadGame()
                     ElseIf NumberOfLines = 6 Then
@@ -1002,7 +1002,7 @@ Public Class Form1
         Try
 
             Dim d As String() = Directory.GetFiles(ModFolderPath)
-            Dim Ng As Integer
+            Dim modCount As Integer
             For Each f1 As String In d
                 Dim fileParts As String() = Path.GetFileName(f1).Split(".")
                 If fileParts(0) > HighID Then
@@ -1015,7 +1015,7 @@ Public Class Form1
                 If File.Exists(ModFolderPath & "\" & i & ".mfp") Then
                     Dim lines1 As String() = File.ReadAllLines(ModFolderPath & "\" & i & ".mfp")
                     If ToolStripComboBox1.SelectedItem = lines1(0) Then
-                        ixu = i
+                        AktvFolderID = i
                         NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & i & ".mfp").Length
                         LastStartName = ToolStripComboBox1.SelectedItem.ToString
                         If NumberOfLines = 7 Then
@@ -1074,8 +1074,8 @@ Public Class Form1
                                     ListBox1.Items.Remove(ListBox1.Items.Item(l).ToString)
                                 End If
                             Next
-                            Ng = My.Computer.FileSystem.GetFiles(lines1(1), FileIO.SearchOption.SearchTopLevelOnly, "**").Count
-                            If ListBox1.Items.Count <> Ng Then
+                            modCount = My.Computer.FileSystem.GetFiles(lines1(1), FileIO.SearchOption.SearchTopLevelOnly, "**").Count
+                            If ListBox1.Items.Count <> modCount Then
                                 Call Sleep(2000)
                             Else
                                 Call StartGame()
@@ -1103,7 +1103,7 @@ Public Class Form1
         Try
             If ListBox2.Items.Count = 0 Then
                 Dim line As String() = File.ReadAllLines(ModFolderPath & "\" & SGID & ".mfp")
-                NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
+                NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp").Length
                 If AutoStartCheck = True Then
                     If ListBox4.Items.Count = 0 Then
                         Panel3.Visible = True
@@ -1143,7 +1143,7 @@ Public Class Form1
             Dim lastIndex As Integer = ListBox2.Items.Count - 1
             Dim modFile As String = Path.GetFileName(ListBox2.Items.Item(lastIndex).ToString & ".zip")
 
-            NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp").Length
+            NumberOfLines = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp").Length
 
             If NumberOfLines = 6 Then
                 client.DownloadFileAsync(New Uri(lines(3) & "mods/" & ListBox2.Items.Item(lastIndex).ToString & ".zip"), lines(1) & "\" & modFile, lines(1) & "\" & modFile)
@@ -1177,7 +1177,7 @@ Public Class Form1
 
     Public Sub StartGame()
         MetroProgressbar1.ShowValueAsText = False
-        Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & ixu & ".mfp")
+        Dim lines As String() = File.ReadAllLines(ModFolderPath & "\" & AktvFolderID & ".mfp")
         Dim doc1 As XDocument = XDocument.Load(My.Settings.mygames & "\gameSettings.xml")
         For Each entry1 In doc1.Descendants("gameSettings")
             Dim xModDirOve As XElement = entry1.Element("modsDirectoryOverride")
