@@ -8,19 +8,19 @@ Public Class i18n
             ' Change has a file to read.
             IO.File.Create(languagePath + language + ".lng").Dispose()
         End If
-        Dim returValue As String = ""
+        Dim returnValue As String = ""
         Dim first = True
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(
             languagePath, FileIO.SearchOption.SearchTopLevelOnly, "*.lng")
             If first = True Then
-                returValue = IO.Path.GetFileNameWithoutExtension(foundFile)
+                returnValue = IO.Path.GetFileNameWithoutExtension(foundFile)
             Else
-                returValue = returValue + "," + IO.Path.GetFileNameWithoutExtension(foundFile)
+                returnValue = returnValue + "," + IO.Path.GetFileNameWithoutExtension(foundFile)
             End If
             first = False
         Next
         ' With no .lng files this returns one empty entry, not an empty array.
-        Return returValue.Split(",")
+        Return returnValue.Split(",")
     End Function
     Public Sub SetLanguage(lang As String)
         If Not lang = "" Then
@@ -41,11 +41,11 @@ Public Class i18n
         For Each line As String In contents.Split({vbNewLine}, StringSplitOptions.None)
             If line.Contains("=") Then
                 ' Only the text up to the next "=" is kept as the value.
-                Dim key = line.Split("=")
+                Dim keyValue = line.Split("=")
                 ' Remove before Add so a key listed twice keeps its last value instead of throwing
                 ' on the duplicate.
-                variables.Remove(key(0))
-                variables.Add(key(0), key(1))
+                variables.Remove(keyValue(0))
+                variables.Add(keyValue(0), keyValue(1))
             End If
         Next
         Changed(variables)
